@@ -1225,7 +1225,7 @@ Public Class frmMain
             lblCheckingStatus.Refresh()
             Me.Cursor = Cursors.WaitCursor
 
-            procID = Shell("default.exe", AppWinStyle.NormalFocus, True)
+            procID = Shell(Application.StartupPath & "\default.exe", AppWinStyle.NormalFocus, True)
 
             Wait(5000)
 
