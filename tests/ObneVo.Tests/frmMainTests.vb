@@ -54,23 +54,21 @@ Public Class frmMainTests
 
     <Fact>
     Sub ClosingDeletesTheTempFiles()
+        Dim strFiles As String() = {"check.exe", "check.hex", "new.exe", "new.hex", "default.exe", "default.hex"}
         frm.Show()
-        For Each strFile In {"check.exe", "check.hex", "new.exe", "new.hex", "default.exe", "default.hex"}
+        For Each strFile In strFiles
             File.WriteAllText(strFile, "")
         Next
         frm.Close()
 
-        For Each strFile In {"check.exe", "check.hex", "new.exe", "new.hex", "default.exe", "default.hex"}
+        For Each strFile In strFiles
             Assert.False(File.Exists(strFile), strFile)
         Next
     End Sub
 
     <Fact>
     Sub YesConfirmsModelUrpvk()
-        WritePad(strPad, "URPVK")
-        Environment.SetEnvironmentVariable("RESPONSE_PAD", strPad)
-        frm.Show()
-        Answering(DialogResult.OK, Sub() frm.cmdYes.PerformClick())
+        ClickYes("URPVK")
 
         Assert.Equal("URPVK 00002", frm.lblCheckingStatus.Text)
         Assert.True(frm.cboVoiceKey.Enabled)
@@ -79,10 +77,7 @@ Public Class frmMainTests
 
     <Fact>
     Sub YesRefusesAnotherModel()
-        WritePad(strPad, "URPXX")
-        Environment.SetEnvironmentVariable("RESPONSE_PAD", strPad)
-        frm.Show()
-        Answering(DialogResult.OK, Sub() frm.cmdYes.PerformClick())
+        ClickYes("URPXX")
 
         Assert.Equal("URPXX 00002", frm.lblCheckingStatus.Text)
         Assert.False(frm.cboButton1.Enabled)
@@ -91,9 +86,7 @@ Public Class frmMainTests
 
     <Fact>
     Sub YesWithoutPadReportsFailedRead()
-        Environment.SetEnvironmentVariable("RESPONSE_PAD", Nothing)
-        frm.Show()
-        Answering(DialogResult.OK, Sub() frm.cmdYes.PerformClick())
+        ClickYes(Nothing)
 
         Assert.Equal("Cannot check model or existing firmware version.", frm.lblCheckingStatus.Text)
         Assert.True(frm.cmdYes.Enabled)
@@ -130,6 +123,16 @@ Public Class frmMainTests
         Assert.Equal(strDefault, strNew)
         File.Delete("default.hex")
         File.Delete("new.hex")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks Yes with a pad that holds model strModel, or with no pad when strModel is Nothing.
+    ''' </summary>
+    Private Sub ClickYes(ByVal strModel As String)
+        If strModel IsNot Nothing Then WritePad(strPad, strModel)
+        Environment.SetEnvironmentVariable("RESPONSE_PAD", If(strModel Is Nothing, Nothing, strPad))
+        frm.Show()
+        Answering(DialogResult.OK, Sub() frm.cmdYes.PerformClick())
     End Sub
 
     Private Sub CallPrivate(ByVal strMethod As String)
