@@ -29,8 +29,8 @@ Public Class frmMain
 
     Private Sub LoadDefaultHexFile()
 
-        ' Relative path, resolved against the current directory.
-        Dim reader As New StreamReader("default.hex")
+        ' Read from the application folder, where cmdFlash_Click writes it.
+        Dim reader As New StreamReader(Path.Combine(Application.StartupPath, "default.hex"))
 
         Dim strData As String = ""
         strDefultHexFile = ""
@@ -758,6 +758,9 @@ Public Class frmMain
             cmdDontKnow.Enabled = True
             cmdUpdateResponseDevice.Enabled = False
             cmdFlashDefault.Enabled = False
+            ' check.exe did not run, so there is no check.hex to read
+            Me.Cursor = Cursors.Default
+            Exit Sub
 
         End Try
 
@@ -781,9 +784,10 @@ Public Class frmMain
         strData = reader.ReadLine()
         ' Reduces each record line to its data bytes. Characters 1 to 9 (colon, byte count,
         ' address, record type) and the trailing 2-character checksum are dropped. Example: the
-        ' end-of-file record ":00000001FF" leaves an empty string.
-        strData = Mid(strData, 10, strData.Length())
-        strData = Mid(strData, 1, strData.Length() - 2)
+        ' end-of-file record ":00000001FF" leaves an empty string, and so do an empty file and a line
+        ' too short to hold a checksum.
+        strData = Mid(strData, 10, Len(strData))
+        strData = Mid(strData, 1, Math.Max(Len(strData) - 2, 0))
         strCheckHexFile = strData
 
         ' Read until end of file
@@ -795,7 +799,7 @@ Public Class frmMain
             ' as well as the end of file.
             If strData <> Nothing Then
                 strData = Mid(strData, 10, strData.Length())
-                strData = Mid(strData, 1, strData.Length() - 2)
+                strData = Mid(strData, 1, Math.Max(Len(strData) - 2, 0))
                 strCheckHexFile = strCheckHexFile + strData
             End If
         Loop
@@ -1052,6 +1056,9 @@ Public Class frmMain
             cmdDontKnow.Enabled = True
             cmdUpdateResponseDevice.Enabled = False
             cmdFlashDefault.Enabled = False
+            ' new.exe did not run, so the device was not configured
+            Me.Cursor = Cursors.Default
+            Exit Sub
 
         End Try
 
@@ -1242,6 +1249,9 @@ Public Class frmMain
             cmdDontKnow.Enabled = True
             cmdUpdateResponseDevice.Enabled = False
             cmdFlashDefault.Enabled = False
+            ' default.exe did not run, so the device was not configured
+            Me.Cursor = Cursors.Default
+            Exit Sub
 
         End Try
 

@@ -95,12 +95,14 @@ Public Class frmMainTests
 
     ''' <summary>
     ''' The patch of cmdFlash_Click, step by step on the embedded default.hex. The codes of buttons
-    ''' 1 to 4 make that record's checksum 05, which Hex gives as one digit.
+    ''' 1 to 4 make that record's checksum 05, which Hex gives as one digit. default.hex is written
+    ''' where cmdFlash_Click writes it, in the program's folder; the test host's is not the current one.
     ''' </summary>
     <Fact>
     Sub UpdatePatchesTheKeystrokesAndTheirChecksums()
         Dim strDefault As String() = Split(Text.Encoding.ASCII.GetString(Global.ObneVo.My.Resources.defaulthex), vbCrLf)
-        File.WriteAllBytes("default.hex", Global.ObneVo.My.Resources.defaulthex)
+        Dim strDefaultHex As String = Path.Combine(Application.StartupPath, "default.hex")
+        File.WriteAllBytes(strDefaultHex, Global.ObneVo.My.Resources.defaulthex)
         CallPrivate("LoadDefaultHexFile")
         frm.InjectKeyStroke3(19517, "30")
         frm.InjectKeyStroke3(19521, "31")
@@ -121,7 +123,7 @@ Public Class frmMainTests
         strNew(434) = strDefault(434)
         strNew(435) = strDefault(435)
         Assert.Equal(strDefault, strNew)
-        File.Delete("default.hex")
+        File.Delete(strDefaultHex)
         File.Delete("new.hex")
     End Sub
 
