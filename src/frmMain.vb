@@ -710,12 +710,12 @@ Public Class frmMain
 
         ' Write the check.exe application to disk
         Dim filename As String = Path.Combine(Application.StartupPath, "check.exe")
-        Dim null As Byte() = My.Resources.checkexe
+        Dim bytCheckExe As Byte() = My.Resources.checkexe
         ' OpenOrCreate writes from the start without truncating, so a longer file already there
         ' would keep its tail. The delete above removes any such file first.
         Dim FS As New FileStream(filename, FileMode.OpenOrCreate)
         Dim BW As New BinaryWriter(FS)
-        BW.Write(null)
+        BW.Write(bytCheckExe)
         BW.Close()
         FS.Close()
 
@@ -982,20 +982,20 @@ Public Class frmMain
 
         ' Write programming files to disk
         Dim filename As String = Path.Combine(Application.StartupPath, "new.exe")
-        Dim null As Byte() = My.Resources.newexe
+        Dim bytNewExe As Byte() = My.Resources.newexe
         Dim FS As New FileStream(filename, FileMode.OpenOrCreate)
         Dim BW As New BinaryWriter(FS)
-        BW.Write(null)
+        BW.Write(bytNewExe)
         BW.Close()
         FS.Close()
 
         ' Written from the same resource on every flash, so LoadDefaultHexFile always starts from
         ' the unpatched image.
         Dim filename2 As String = Path.Combine(Application.StartupPath, "default.hex")
-        Dim null2 As Byte() = My.Resources.defaulthex
+        Dim bytDefaultHex As Byte() = My.Resources.defaulthex
         Dim FS2 As New FileStream(filename2, FileMode.OpenOrCreate)
         Dim BW2 As New BinaryWriter(FS2)
-        BW2.Write(null2)
+        BW2.Write(bytDefaultHex)
         BW2.Close()
         FS2.Close()
 
@@ -1208,18 +1208,18 @@ Public Class frmMain
 
         ' Write programming files to disk
         Dim filename As String = Path.Combine(Application.StartupPath, "default.exe")
-        Dim null As Byte() = My.Resources.defaultexe
+        Dim bytDefaultExe As Byte() = My.Resources.defaultexe
         Dim FS As New FileStream(filename, FileMode.OpenOrCreate)
         Dim BW As New BinaryWriter(FS)
-        BW.Write(null)
+        BW.Write(bytDefaultExe)
         BW.Close()
         FS.Close()
 
         Dim filename2 As String = Path.Combine(Application.StartupPath, "default.hex")
-        Dim null2 As Byte() = My.Resources.defaulthex
+        Dim bytDefaultHex As Byte() = My.Resources.defaulthex
         Dim FS2 As New FileStream(filename2, FileMode.OpenOrCreate)
         Dim BW2 As New BinaryWriter(FS2)
-        BW2.Write(null2)
+        BW2.Write(bytDefaultHex)
         BW2.Close()
         FS2.Close()
 
