@@ -384,7 +384,7 @@ Public Class frmMain
             End If
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Lets frmMain_KeyDown see Ctrl+F whichever control has focus.
         Me.KeyPreview = True
