@@ -738,10 +738,8 @@ Public Class frmMain
             ' Shell is called with Wait set to True, so this thread blocks until check.exe exits,
             ' and Wait(5000) then adds 5 seconds. The code after the Try reads check.hex from the
             ' current directory, so it must exist by then.
-            Dim check As String = Application.StartupPath & "\check.exe"
-
             ' Check model and firmware check
-            procID = Shell(check, AppWinStyle.NormalFocus, True)
+            procID = Shell(Application.StartupPath & "\check.exe", AppWinStyle.NormalFocus, True)
 
             ' Wait 5 seconds for the firmware check to finish
             Wait(5000)
@@ -870,7 +868,7 @@ Public Class frmMain
             ' Only the model is compared; the version is shown but not checked.
             If strDeviceModel = Model Then
                 lblCheckingStatus.ForeColor = Color.Green
-                lblCheckingStatus.Text = "" & strDeviceModel + " " + strDeviceVersion
+                lblCheckingStatus.Text = strDeviceModel + " " + strDeviceVersion
                 lblCheckingStatus.Refresh()
                 MessageBox.Show("Please unplug and then replug your response device whilst holding down button 1." + vbNewLine + vbNewLine + "Configure your response device and then click on Update." + vbNewLine + vbNewLine + "Consult the instructions panel for more information.", "Configuration Status: Response device confirmed", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 cboButton1.Enabled = True
@@ -893,7 +891,7 @@ Public Class frmMain
 
             Else
                 lblCheckingStatus.ForeColor = Color.Red
-                lblCheckingStatus.Text = "" & strDeviceModel + " " + strDeviceVersion
+                lblCheckingStatus.Text = strDeviceModel + " " + strDeviceVersion
                 lblCheckingStatus.Refresh()
                 MessageBox.Show("Your response device model does not match the model this utlity and firmware are designed to work with. Please contact Northwind Labs for advice.", "Model and Firmware Check", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
@@ -1038,9 +1036,8 @@ Public Class frmMain
             lblCheckingStatus.Text = "Storing new configuration. Please wait..."
             lblCheckingStatus.Refresh()
             Me.Cursor = Cursors.WaitCursor
-            Dim cmd As String = Application.StartupPath & "\new.exe"
             ' Blocks until new.exe exits, then waits 5 more seconds.
-            procID = Shell(cmd, AppWinStyle.NormalFocus, True)
+            procID = Shell(Application.StartupPath & "\new.exe", AppWinStyle.NormalFocus, True)
             Wait(5000)
 
         Catch ex As System.Exception
